@@ -9,6 +9,7 @@ Imports System.Web.UI.WebControls
 Namespace ASP
     Public Class pharmacy_pharmacysearch_aspx
         Inherits Global.Pharmacy_PharmacySearch
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared initialized As Boolean
         Private Shared stringResource As Object
