@@ -21,7 +21,10 @@ install() {
 stop() {
     [ -f "$run/nginx.pid" ] && kill "$(cat "$run/nginx.pid")" 2>/dev/null || true
     [ -f "$run/mono.pid" ] && kill "$(cat "$run/mono.pid")" 2>/dev/null || true
-    [ -f "$run/pgdata" ] && runuser -u postgres -- "$pgbin/pg_ctl" -D "$(cat "$run/pgdata")" -m fast stop 2>/dev/null || true
+    if [ -f "$run/pgdata" ]; then
+        runuser -u postgres -- "$pgbin/pg_ctl" -D "$(cat "$run/pgdata")" -m fast stop > /dev/null 2>&1 || true
+        rm -rf "$(cat "$run/pgdata")"
+    fi
     rm -f "$run/nginx.pid" "$run/mono.pid" "$run/pgdata"
 }
 
