@@ -85,6 +85,7 @@ Public Class Pharmacy_PharmacySearch
             Dim _refeDATE As DateTime
             If txtRefrmdate.Value.Trim.Length > 0 Then
                 If (_genFunc.ConvertToDate(txtRefrmdate.Value.Trim, _refsDATE, "dd/MM/yyyy") = False) Then
+                    _genFunc.RunScript(Page, "ShowError('Warning','Error On From Date Format ! ');", True)
                     Throw New Exception("Error On From Date Format ! ")
                 End If
             Else
@@ -96,6 +97,7 @@ Public Class Pharmacy_PharmacySearch
             End If
             If txtReTodate.Value.Trim.Length > 0 Then
                 If (_genFunc.ConvertToDate(txtReTodate.Value.Trim, _refeDATE, "dd/MM/yyyy") = False) Then
+                    _genFunc.RunScript(Page, "ShowError('Warning','Error On To Date Format ! ');", True)
                     Throw New Exception("Error On To Date Format ! ")
                 End If
             Else
@@ -123,7 +125,7 @@ Public Class Pharmacy_PharmacySearch
             End If
             dt = _pharmacyBLL.SearchLabRefund(_where)
             If dt.Rows.Count > 0 Then
-                If Not Request("Pt_no") Is Nothing Then
+                If Not String.IsNullOrEmpty(Request("Pt_no")) Then
                     If (Request("Pt_no")).Length > 0 Then
                         rptDreturnSearch.DataSource = dt.Select("pt_no='" + Request("Pt_no").Replace("'", "''") + "'", "")
                         rptDreturnSearch.DataBind()
