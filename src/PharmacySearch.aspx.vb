@@ -32,16 +32,14 @@ Public Class Pharmacy_PharmacySearch
         Try
             _genFunc.CheckSession()
             If Not IsPostBack Then
-                Dim _objHospitalDtoDEC As New HospitalDto()
                 Dim _HospitalBll As HospitalBLL
                 Dim _objHospitalDto As HospitalDto
                 Dim _objCriteria As Criteria
                 Dim decimalPoints As Integer
-                _objHospitalDto = New HospitalDto()
                 _HospitalBll = New HospitalBLL()
                 _objCriteria = New Criteria()
                 _objHospitalDto = _HospitalBll.Retrieve(_objCriteria).ElementAtOrDefault(0)
-                decimalPoints = Convert.ToInt32(Convert.ToDecimal(_objHospitalDto.HospitalDecimal))
+                decimalPoints = Convert.ToInt32(_objHospitalDto.HospitalDecimal)
                 hidDecimalCount.Value = CStr(decimalPoints)
                 txtRefrmdate.Value = DateTime.Now.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture)
                 txtReTodate.Value = DateTime.Now.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture)
@@ -78,9 +76,7 @@ Public Class Pharmacy_PharmacySearch
     End Sub
     Private Sub SearchRefund()
         Try
-            Dim _billingBll As New BillingBLL
             Dim _where As String = ""
-            Dim _dt As New DataTable
             Dim _refsDATE As DateTime
             Dim _refeDATE As DateTime
             If txtRefrmdate.Value.Trim.Length > 0 Then
