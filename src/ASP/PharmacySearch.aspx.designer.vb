@@ -356,11 +356,11 @@ Namespace ASP
             literal.TemplateControl = Me
             literal.SetStaticString(0, vbCrLf & "                                <tr>" & vbCrLf & "                                    <td style=""width: 10%;"">" & vbCrLf & "                                        ")
             literal.SetStaticString(1, vbCrLf & "                                        ")
-            AddHandler literal.DataBinding, AddressOf __DataBind__control14
+            AddHandler literal.DataBinding, AddressOf CacrLiteral_DataBinding
             Return literal
         End Function
 
-        Public Sub __DataBind__control14(sender As Object, e As EventArgs)
+        Public Sub CacrLiteral_DataBinding(sender As Object, e As EventArgs)
             Dim item As RepeaterItem
             Dim literal As DataBoundLiteralControl = DirectCast(sender, DataBoundLiteralControl)
             item = DirectCast(literal.BindingContainer, RepeaterItem)
@@ -373,11 +373,11 @@ Namespace ASP
             hidden.TemplateControl = Me
             DirectCast(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hfcacr"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control15
+            AddHandler hidden.DataBinding, AddressOf CacrHidden_DataBinding
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control15(sender As Object, e As EventArgs)
+        Public Sub CacrHidden_DataBinding(sender As Object, e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -390,11 +390,11 @@ Namespace ASP
             literal.TemplateControl = Me
             literal.SetStaticString(0, vbCrLf & "                                    </td>" & vbCrLf & "                                    <td style=""width: 10%;"">" & vbCrLf & "                                        ")
             literal.SetStaticString(1, vbCrLf & "                                        ")
-            AddHandler literal.DataBinding, AddressOf __DataBind__control16
+            AddHandler literal.DataBinding, AddressOf MrNoLiteral_DataBinding
             Return literal
         End Function
 
-        Public Sub __DataBind__control16(sender As Object, e As EventArgs)
+        Public Sub MrNoLiteral_DataBinding(sender As Object, e As EventArgs)
             Dim item As RepeaterItem
             Dim literal As DataBoundLiteralControl = DirectCast(sender, DataBoundLiteralControl)
             item = DirectCast(literal.BindingContainer, RepeaterItem)
@@ -407,11 +407,11 @@ Namespace ASP
             hidden.TemplateControl = Me
             DirectCast(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hfmrno"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control17
+            AddHandler hidden.DataBinding, AddressOf MrNoHidden_DataBinding
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control17(sender As Object, e As EventArgs)
+        Public Sub MrNoHidden_DataBinding(sender As Object, e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -424,11 +424,11 @@ Namespace ASP
             hidden.TemplateControl = Me
             DirectCast(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hdmrcslno"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control18
+            AddHandler hidden.DataBinding, AddressOf MrcSlnoHidden_DataBinding
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control18(sender As Object, e As EventArgs)
+        Public Sub MrcSlnoHidden_DataBinding(sender As Object, e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -441,11 +441,11 @@ Namespace ASP
             literal.TemplateControl = Me
             literal.SetStaticString(0, vbCrLf & "                                    </td>" & vbCrLf & "                                    <td style=""width: 10%;"">" & vbCrLf & "                                        ")
             literal.SetStaticString(1, vbCrLf & "                                        ")
-            AddHandler literal.DataBinding, AddressOf __DataBind__control19
+            AddHandler literal.DataBinding, AddressOf MrdDateLiteral_DataBinding
             Return literal
         End Function
 
-        Public Sub __DataBind__control19(sender As Object, e As EventArgs)
+        Public Sub MrdDateLiteral_DataBinding(sender As Object, e As EventArgs)
             Dim item As RepeaterItem
             Dim literal As DataBoundLiteralControl = DirectCast(sender, DataBoundLiteralControl)
             item = DirectCast(literal.BindingContainer, RepeaterItem)
@@ -458,11 +458,11 @@ Namespace ASP
             hidden.TemplateControl = Me
             DirectCast(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "HidmrdDate"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control20
+            AddHandler hidden.DataBinding, AddressOf MrdDateHidden_DataBinding
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control20(sender As Object, e As EventArgs)
+        Public Sub MrdDateHidden_DataBinding(sender As Object, e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -475,11 +475,11 @@ Namespace ASP
             literal.TemplateControl = Me
             literal.SetStaticString(0, vbCrLf & "                                    </td>" & vbCrLf & "                                    <td style=""width: 10%;"">" & vbCrLf & "                                        ")
             literal.SetStaticString(1, vbCrLf & "                                        ")
-            AddHandler literal.DataBinding, AddressOf __DataBind__control21
+            AddHandler literal.DataBinding, AddressOf PtNoLiteral_DataBinding
             Return literal
         End Function
 
-        Public Sub __DataBind__control21(sender As Object, e As EventArgs)
+        Public Sub PtNoLiteral_DataBinding(sender As Object, e As EventArgs)
             Dim item As RepeaterItem
             Dim literal As DataBoundLiteralControl = DirectCast(sender, DataBoundLiteralControl)
             item = DirectCast(literal.BindingContainer, RepeaterItem)
@@ -492,11 +492,11 @@ Namespace ASP
             hidden.TemplateControl = Me
             DirectCast(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hfptno"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control22
+            AddHandler hidden.DataBinding, AddressOf PtNoHidden_DataBinding
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control22(sender As Object, e As EventArgs)
+        Public Sub PtNoHidden_DataBinding(sender As Object, e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -509,11 +509,11 @@ Namespace ASP
             literal.TemplateControl = Me
             literal.SetStaticString(0, vbCrLf & "                                    </td>" & vbCrLf & "                                    <td style=""width: 25%;"">" & vbCrLf & "                                        ")
             literal.SetStaticString(1, vbCrLf & "                                        ")
-            AddHandler literal.DataBinding, AddressOf __DataBind__control23
+            AddHandler literal.DataBinding, AddressOf PatientNameLiteral_DataBinding
             Return literal
         End Function
 
-        Public Sub __DataBind__control23(sender As Object, e As EventArgs)
+        Public Sub PatientNameLiteral_DataBinding(sender As Object, e As EventArgs)
             Dim item As RepeaterItem
             Dim literal As DataBoundLiteralControl = DirectCast(sender, DataBoundLiteralControl)
             item = DirectCast(literal.BindingContainer, RepeaterItem)
@@ -526,11 +526,11 @@ Namespace ASP
             hidden.TemplateControl = Me
             DirectCast(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hfsacode"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control24
+            AddHandler hidden.DataBinding, AddressOf SaCodeHidden_DataBinding
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control24(sender As Object, e As EventArgs)
+        Public Sub SaCodeHidden_DataBinding(sender As Object, e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -543,11 +543,11 @@ Namespace ASP
             hidden.TemplateControl = Me
             DirectCast(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hfsaalias"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control25
+            AddHandler hidden.DataBinding, AddressOf SaAliasHidden_DataBinding
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control25(sender As Object, e As EventArgs)
+        Public Sub SaAliasHidden_DataBinding(sender As Object, e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -560,11 +560,11 @@ Namespace ASP
             hidden.TemplateControl = Me
             DirectCast(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hfptname"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control26
+            AddHandler hidden.DataBinding, AddressOf PtNameHidden_DataBinding
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control26(sender As Object, e As EventArgs)
+        Public Sub PtNameHidden_DataBinding(sender As Object, e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -577,11 +577,11 @@ Namespace ASP
             literal.TemplateControl = Me
             literal.SetStaticString(0, vbCrLf & "                                    </td>" & vbCrLf & "                                    <td style=""width: 10%;"">" & vbCrLf & "                                        ")
             literal.SetStaticString(1, vbCrLf & "                                        ")
-            AddHandler literal.DataBinding, AddressOf __DataBind__control27
+            AddHandler literal.DataBinding, AddressOf ReceivedByLiteral_DataBinding
             Return literal
         End Function
 
-        Public Sub __DataBind__control27(sender As Object, e As EventArgs)
+        Public Sub ReceivedByLiteral_DataBinding(sender As Object, e As EventArgs)
             Dim item As RepeaterItem
             Dim literal As DataBoundLiteralControl = DirectCast(sender, DataBoundLiteralControl)
             item = DirectCast(literal.BindingContainer, RepeaterItem)
@@ -594,11 +594,11 @@ Namespace ASP
             hidden.TemplateControl = Me
             DirectCast(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hfreceivedby"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control28
+            AddHandler hidden.DataBinding, AddressOf ReceivedByHidden_DataBinding
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control28(sender As Object, e As EventArgs)
+        Public Sub ReceivedByHidden_DataBinding(sender As Object, e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
@@ -613,11 +613,11 @@ Namespace ASP
             literal.SetStaticString(1, vbCrLf & "                                    </td>" & vbCrLf & "                                    <td style=""width: 10%; padding-left: 5px;"">" & vbCrLf & "                                        ")
             literal.SetStaticString(2, vbCrLf & "                                    </td>" & vbCrLf & "                                    <td style=""width: 5%; text-align: center; padding: 3px;"">" & vbCrLf & "                                        ")
             literal.SetStaticString(3, vbCrLf & "                                         ")
-            AddHandler literal.DataBinding, AddressOf __DataBind__control29
+            AddHandler literal.DataBinding, AddressOf AmountLiteral_DataBinding
             Return literal
         End Function
 
-        Public Sub __DataBind__control29(sender As Object, e As EventArgs)
+        Public Sub AmountLiteral_DataBinding(sender As Object, e As EventArgs)
             Dim item As RepeaterItem
             Dim literal As DataBoundLiteralControl = DirectCast(sender, DataBoundLiteralControl)
             item = DirectCast(literal.BindingContainer, RepeaterItem)
@@ -632,11 +632,11 @@ Namespace ASP
             hidden.TemplateControl = Me
             DirectCast(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
             hidden.ID = "hdCancel"
-            AddHandler hidden.DataBinding, AddressOf __DataBinding__control30
+            AddHandler hidden.DataBinding, AddressOf CancelHidden_DataBinding
             Return hidden
         End Function
 
-        Public Sub __DataBinding__control30(sender As Object, e As EventArgs)
+        Public Sub CancelHidden_DataBinding(sender As Object, e As EventArgs)
             Dim item As RepeaterItem
             Dim hidden As HtmlInputHidden = DirectCast(sender, HtmlInputHidden)
             item = DirectCast(hidden.BindingContainer, RepeaterItem)
